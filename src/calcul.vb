@@ -109,8 +109,8 @@ Module Calcul
             y2 = y1
         Else
             If pv = 0 Then
-                y1 = 0
-                y2 = B
+                y1 = B
+                y2 = 0
                 x1 = -1 / pu
                 x2 = x1
             Else
@@ -272,7 +272,7 @@ Module Calcul
             Ain = (1 - U0) * A
             b1 = (1 - V0) * B
             'Déterminer ou se situe l'équation triangulaire
-            If ex1 > ey1 Then
+            If ex1 >= ey1 Then
                 pu = -1 / V0 / A
                 pv = -1 / U0 / B
             End If
