@@ -80,12 +80,12 @@ Public Class FenetreTests
         Dim relue As New RichTextBox()
         relue.LoadFile(Directory.GetFiles(Path.Combine(_dossier, "resultat"))(0))
         relue.Select(relue.Text.IndexOf("Rédacteur"), 9)
-        Dim lu As Ralnoro.Style_selection = New Ralnoro.frmEdit With {.RtbEdit = relue}.Lecture_style()
-        Assert.Equal(FontFamily.GenericSansSerif.Name, lu.police.Name)
-        Assert.Equal(14.0F, lu.taille)
-        Assert.True(lu.gras And lu.italic And lu.souligne And lu.barre)
+        Dim lu As Font = relue.SelectionFont
+        Assert.Equal(FontFamily.GenericSansSerif.Name, lu.FontFamily.Name)
+        Assert.Equal(14.0F, lu.Size)
+        Assert.True(lu.Bold And lu.Italic And lu.Underline And lu.Strikeout)
         ' Mono's RichTextBox writes no background colour into RTF: the file keeps the other seven.
-        Assert.Equal(Color.Red.ToArgb(), lu.couleur.ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), relue.SelectionColor.ToArgb())
     End Sub
 
 End Class
