@@ -11,7 +11,7 @@ Public Class CalculTests
     ''' <summary>
     ''' Runs Calcul_Ralnoro as BtnCalcul_Click does and returns the note's text.
     ''' </summary>
-    Friend Shared Function Note(A As Double, B As Double, ex As Double, ey As Double, Tc As Integer, ByRef surface As Integer) As String
+    Private Shared Function Note(A As Double, B As Double, ex As Double, ey As Double, Tc As Integer, ByRef surface As Integer) As String
         Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
         Dim sw As New StringWriter()
         Dim rtf As New Ralnoro.RtfAnsiTextWriter(sw, New Font(FontFamily.GenericSerif, 12))
