@@ -79,13 +79,13 @@ Module Calcul
                         surface = 3
 
                     Else
-                        surftrapezoidale(cote, Tc, A, B, Fex, per, ex1, ey1, eu, ev, sigma0, pu, pv, Verif)
                         surface = 2
+                        surftrapezoidale(cote, Tc, A, B, Fex, per, ex1, ey1, eu, ev, sigma0, pu, pv, Verif, surface)
                     End If
                 End If
             Else
-                surftrapezoidale(cote, Tc, A, B, Fex, per, ex1, ey1, eu, ev, sigma0, pu, pv, Verif)
                 surface = 2
+                surftrapezoidale(cote, Tc, A, B, Fex, per, ex1, ey1, eu, ev, sigma0, pu, pv, Verif, surface)
             End If
         End If
 
@@ -298,7 +298,7 @@ Module Calcul
     End Sub
 
     Private Sub surftrapezoidale(ByVal b1 As Double, ByVal Tc As Integer, ByVal A As Double, ByVal B As Double, ByVal Fex As Double, ByVal q As Double,
-                                 ByVal ex1 As Double, ByVal ey1 As Double, ByVal x3 As Double, ByVal h3 As Double, ByRef sx As Double, ByRef pu As Double, ByRef pv As Double, ByRef Verif As Boolean)
+                                 ByVal ex1 As Double, ByVal ey1 As Double, ByVal x3 As Double, ByVal h3 As Double, ByRef sx As Double, ByRef pu As Double, ByRef pv As Double, ByRef Verif As Boolean, ByRef surface As Integer)
         'Marche pour PUF et PFV pour PFV Tc= 2
 
         Dim y3 As Double
@@ -348,10 +348,11 @@ Module Calcul
         End If
 
         ' A compressed length longer than q reaches the next edge, so the pentagonal solution
-        ' overwrites sx, pu and pv.
+        ' overwrites sx, pu and pv, and the surface becomes pentagonal.
         If m2 > q Then 'Check if pentagonal is true
             ' fonction pour teta1 et teta2 de longueur m UV ou 3
             surfpentagonale(Tc, A, B, Fex, ex1, ey1, x3, h3, sx, pu, pv, Verif)
+            surface = 3
         End If
 
 

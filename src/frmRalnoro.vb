@@ -343,7 +343,7 @@ Public Class frmRalnoro
                         End If
                     Else
                         If D23 < D24 Then
-                            pt5 = New Point(decalageX + (B * RapportY), decalageY) ' 5eme point
+                            pt5 = New Point(decalageX, decalageY + (A * RapportY)) ' 5eme point
                         Else
                             pt5 = New Point(decalageX + (B * RapportY), decalageY + (A * RapportY)) ' 5eme point
                         End If
@@ -351,13 +351,13 @@ Public Class frmRalnoro
                 Else
                     If D22 < D23 Then
                         If D22 < D24 Then
-                            pt5 = New Point(decalageX, decalageY + (A * RapportY)) ' 5eme point
+                            pt5 = New Point(decalageX + (B * RapportY), decalageY) ' 5eme point
                         Else
                             pt5 = New Point(decalageX + (B * RapportY), decalageY + (A * RapportY)) ' 5eme point
                         End If
                     Else
                         If D23 < D24 Then
-                            pt5 = New Point(decalageX + (B * RapportY), decalageY) ' 5eme point
+                            pt5 = New Point(decalageX, decalageY + (A * RapportY)) ' 5eme point
                         Else
                             pt5 = New Point(decalageX + (B * RapportY), decalageY + (A * RapportY)) ' 5eme point
                         End If
@@ -409,6 +409,12 @@ Public Class frmRalnoro
         pt = New Rectangle(decalageX + (RapportY * B / 2) + (ex * RapportY) - 3, decalageY + (RapportY * A / 2) + (ey * RapportY) - 3, 6, 6)
         G1.DrawEllipse(ourPen2, pt)
         G1.DrawString("P", ourFont, Brushes.Black, CInt(decalageX + (RapportY * B / 2) + (RapportY * ex) + 5), CInt((decalageY + (RapportY * A / 2)) + (RapportY * ey) + 5))
+        G1.Dispose()
+        ourPen1.Dispose()
+        ourPen2.Dispose()
+        penrouge.Dispose()
+        fill.Dispose()
+        ourFont.Dispose()
 
     End Sub
 

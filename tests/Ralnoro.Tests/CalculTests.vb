@@ -34,7 +34,7 @@ Public Class CalculTests
     <InlineData(2, 2, 0.3, 0.3, 1, 3, "0.743", "3.438")>  ' pentagone, ex/A = ey/B
     <InlineData(2, 3, 0.6, 0.9, 2, 1, "0.926", "1.080")>  ' constante, triangulaire
     <InlineData(2, 3, 0.4, 0.15, 2, 2, "0.286", "3.495")> ' constante, trapézoïdale
-    <InlineData(2, 3, 0.1, 0.1, 2, 2, "0.188", "5.325")>  ' constante, pentagone par racineequation
+    <InlineData(2, 3, 0.1, 0.1, 2, 3, "0.188", "5.325")>  ' constante, pentagone par racineequation
     Public Sub Calcul_donne_forme_contrainte_et_aire(A As Double, B As Double, ex As Double, ey As Double, Tc As Integer,
                                                      surface As Integer, contrainte As String, aire As String)
         Dim trouvee As Integer
