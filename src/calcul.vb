@@ -18,7 +18,6 @@ Module Calcul
         Dim sigma0 As Double, pu As Double, pv As Double
         Dim aire As Double, a_semelle As Double, a_contact As Double, per As Double
         Dim Mex As Double, Mey As Double
-        Dim y3 As Double, h3 As Double, Ww3 As Double
 
         ' A ratio above 0.5 puts the resultant outside the footing, so the routine stops before
         ' anything is written to rtf.
@@ -62,7 +61,7 @@ Module Calcul
 
                     '3eme tranche
                     Dim per3 As Double
-                    Dim A5, u_ As Double, v_ As Double
+                    Dim A5, u_ As Double
                     Dim aire3 As Double
 
                     per3 = per / 2 - ev * per
@@ -225,9 +224,9 @@ Module Calcul
         ''if erreur Verif=false
 
         Dim n, i As Integer
-        Dim sig, alpha, beta, Dens, ronc, ronc2, U0, V0, u, v, z, b1, Ain As Double
-        Dim epsilon, fu, fv, teta1(22), teta2(22), rou(22), rov(22), Fac As Double
-        Dim F0, Fnc_teta1, teta10, teta20 As Double
+        Dim sig, alpha, beta, ronc, U0, V0, u, v, b1, Ain As Double
+        Dim epsilon, fu, fv, teta1(22), teta2(22), rou(22), rov(22) As Double
+        Dim F0 As Double
 
         '' Fonctionne avec Tc=1 ou 2
 
@@ -305,9 +304,6 @@ Module Calcul
         Dim c, d As Double
         Dim m1, m2, Dens As Double
         Dim Aire As Double
-        Dim Sigma0s As Double
-
-        Dim mu2, Nv2 As Double
 
         ' q·(0.5 - h3) is the distance from the resultant to the nearer edge along q. For example,
         ' q = 2 and h3 = 0.2 give 0.6.
@@ -372,8 +368,8 @@ Module Calcul
 
     Private Sub racineequation(ByVal B As Double, ByVal n1 As Integer, ByVal pr As Double, ByVal ex1 As Double,
     ByVal ey1 As Double, ByRef C5 As Double, ByRef D5 As Double, ByRef Verif As Boolean)
-    Dim c As Double, d As Double, C0 As Double, A0 As Double, O0 As Double, D0 As Double, F2 As Double
-        Dim F0, F1, pas, v1 As Double, top As Integer
+    Dim C0 As Double, A0 As Double, O0 As Double, D0 As Double, F2 As Double
+        Dim F0, F1, v1 As Double, top As Integer
 
         C0 = 0.0
         A0 = B
