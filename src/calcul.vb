@@ -10,8 +10,6 @@ Module Calcul
         'Calcul de la distribution de contraintes et de la surface semelle comprimé pour PUF et PFV
         Dim ex1 As Double = ex / A
         Dim ey1 As Double = ey / B
-        Dim ex2 As Double
-        Dim ey2 As Double
         Dim cote As Double
         Dim lim As Double
         Dim eu As Double, ev As Double
@@ -90,15 +88,13 @@ Module Calcul
 
         If Verif = False Then Exit Sub 'arrêter si erreur dans Surfpentagonale
 
-        ey2 = ey / B
         Mey = Fex * ey
-        ex2 = ex / A
         Mex = Fex * ex
 
         rtf.WriteStartGroup()
-        rtf.WriteString("Suivant OX : Moment = " & Mex.ToString("#0.000") & " MN.m  Excentricité = " & ex.ToString("#0.000") & " m  ex/A = " & ex2.ToString("#0.000"))
+        rtf.WriteString("Suivant OX : Moment = " & Mex.ToString("#0.000") & " MN.m  Excentricité = " & ex.ToString("#0.000") & " m  ex/A = " & ex1.ToString("#0.000"))
         rtf.NewLine()
-        rtf.WriteString("Suivant OY : Moment = " & Mey.ToString("#0.000") & " MN.m  Excentricité = " & ey.ToString("#0.000") & " m  ey/B = " & ey2.ToString("#0.000"))
+        rtf.WriteString("Suivant OY : Moment = " & Mey.ToString("#0.000") & " MN.m  Excentricité = " & ey.ToString("#0.000") & " m  ey/B = " & ey1.ToString("#0.000"))
         rtf.NewLine()
 
         If pu = 0 Then
