@@ -123,19 +123,18 @@ Module Calcul
                 End If
             End If
         End If
-        ' VB names ignore case, so Aire and aire are the same variable. Later matches override
-        ' earlier ones, and if no case matches the area stays 0.
+        ' Later matches override earlier ones, and if no case matches the area stays 0.
         If x2 = A And y1 = B Then
-            Aire = (A - x1) * (B - y2) / 2
+            aire = (A - x1) * (B - y2) / 2
         End If
         If x1 = 0 And x2 = A Then
-            Aire = A * B - A * (y1 + y2) / 2
+            aire = A * B - A * (y1 + y2) / 2
         End If
         If y1 = B And y2 = 0 Then
-            Aire = A * B - (x1 + x2) * B / 2
+            aire = A * B - (x1 + x2) * B / 2
         End If
         If x1 = 0 And y2 = 0 Then
-            Aire = A * B - x2 * y1 / 2
+            aire = A * B - x2 * y1 / 2
         End If
 
         'Ecriture dans fenetre et calcul surface de contact
@@ -173,7 +172,7 @@ Module Calcul
         End If
         rtf.WriteString("Contrainte maximun = " & sigma0.ToString("#0.000") & " MPa")
         rtf.NewLine()
-        rtf.WriteString("Aire semelle = " & a_semelle.ToString("#0.000") & " m2   :  Aire de contact = " & Aire.ToString("#0.000") & " m2")
+        rtf.WriteString("Aire semelle = " & a_semelle.ToString("#0.000") & " m2   :  Aire de contact = " & aire.ToString("#0.000") & " m2")
         rtf.NewLine()
         rtf.WriteString("Soit " & a_contact.ToString("#0.0") & " % de l'aire de la semelle")
         rtf.NewLine()
