@@ -25,10 +25,11 @@ Public Class frmRalnoro
         Dim Tc As Integer 'Type de contrainte sous semelle (triangulaire ou constante.)
         Dim Surface As Integer
 
-        Dim EMB As Double 'Moment suivant B ou Mx
-        Dim EMA As Double 'Moment suivant A ou My
-        Dim EM As Double 'Moment maximal appliqué
-        Dim Sigma2 As Double 'Contrainte en N/Cm²
+        'Points d'intersection de la ligne de contrainte nulle avec les bords de la semelle en m
+        Dim x1 As Double
+        Dim y1 As Double
+        Dim x2 As Double
+        Dim y2 As Double
 
         Try
 
@@ -119,7 +120,7 @@ Public Class frmRalnoro
 
             'Calculs.
 
-            Calcul.Calcul_Ralnoro(A, B, ex, ey, Pu, Tc, Sigma2, EMB, EM, EMA, Surface, oRich, Verif)
+            Calcul.Calcul_Ralnoro(A, B, ex, ey, Pu, Tc, x1, y1, x2, y2, Surface, oRich, Verif)
 
             'Note de calcul et résultats.
             msgResult = Directory.GetCurrentDirectory.ToString & "\resultat"
@@ -142,7 +143,7 @@ Public Class frmRalnoro
 
                 'Affichage graphique.
 
-                affichage(EMB, Sigma2, EMA, EM, A, B, Surface, ey, ex)
+                affichage(y1, x1, y2, x2, A, B, Surface, ey, ex)
 
                 'Visualisation de la note de calcul.
 
@@ -247,7 +248,8 @@ Public Class frmRalnoro
     ''' <summary>
     ''' Draws the footing in Pb2 with B across and A downward. x1,y1 and x2,y2 are read as distances
     ''' in metres from the footing's top-left corner and are scaled like the sides. The caller
-    ''' passes its ey as ex and its ex as ey, so the horizontal offset of P comes from the input ey.
+    ''' passes its ey as ex and its ex as ey, so the horizontal offset of P comes from the input ey;
+    ''' it swaps each point's x and y likewise.
     ''' </summary>
     Private Sub affichage(x1 As Double, y1 As Double, x2 As Double, y2 As Double, A As Double, B As Double, surface As Integer, ex As Double, ey As Double)
 
