@@ -3,7 +3,7 @@ Imports System.Drawing.Drawing2D
 Imports System.DateTime
 
 Public Class frmRalnoro
-    Dim msgResult As String ' Nom du dossier contenant les résultats (note de calcul éditée.)
+    Dim Dossier_Resultat As String ' Nom du dossier contenant les résultats (note de calcul éditée.)
     Dim Note_de_Calcul As String 'Nom de la note de calcul éditée.
 
 
@@ -123,7 +123,7 @@ Public Class frmRalnoro
             Calcul.Calcul_Ralnoro(A, B, ex, ey, Pu, Tc, x1, y1, x2, y2, Surface, oRich, Verif)
 
             'Note de calcul et résultats.
-            msgResult = Directory.GetCurrentDirectory.ToString & "\resultat"
+            Dossier_Resultat = Directory.GetCurrentDirectory.ToString & "\resultat"
             ' The name only changes once a second. A second run within the same second gives the
             ' same name, and WriteAllText then replaces that file.
             Note_de_Calcul = "Ndc_Ralnoro_" & Mise_en_Forme(DateTime.Now) & ".rtf"
@@ -135,7 +135,7 @@ Public Class frmRalnoro
             Contenu_Ndc = sw.ToString()
 
             'Mise à jour du contenu de la note de calcul. 
-            System.IO.File.WriteAllText(msgResult & "\" & Note_de_Calcul, Contenu_Ndc)
+            System.IO.File.WriteAllText(Dossier_Resultat & "\" & Note_de_Calcul, Contenu_Ndc)
 
             ' The report file has already been written at this point. The drawing and the preview
             ' follow only if every input passed the check in Lecture.
@@ -147,7 +147,7 @@ Public Class frmRalnoro
 
                 'Visualisation de la note de calcul.
 
-                Rtb1.LoadFile(msgResult & "\" & Note_de_Calcul)
+                Rtb1.LoadFile(Dossier_Resultat & "\" & Note_de_Calcul)
 
             End If
 
@@ -430,7 +430,7 @@ Public Class frmRalnoro
 
             ' Until a calculation has run, both fields are Nothing, so the path passed is just
             ' "\".
-            Call frmEdit.Affichage_frmEdit(msgResult & "\" & Note_de_Calcul)
+            Call frmEdit.Affichage_frmEdit(Dossier_Resultat & "\" & Note_de_Calcul)
         Catch ex As Exception
 
             'Gestion d'erreur.
