@@ -123,7 +123,7 @@ Public Class frmRalnoro
             Calcul.Calcul_Ralnoro(A, B, ex, ey, Pu, Tc, x1, y1, x2, y2, Surface, oRich, Verif)
 
             'Note de calcul et résultats.
-            Dossier_Resultat = Directory.GetCurrentDirectory.ToString & "\resultat"
+            Dossier_Resultat = Directory.GetCurrentDirectory & "\resultat"
             ' The name only changes once a second. A second run within the same second gives the
             ' same name, and WriteAllText then replaces that file.
             Note_de_Calcul = "Ndc_Ralnoro_" & Mise_en_Forme(DateTime.Now) & ".rtf"
@@ -446,10 +446,10 @@ Public Class frmRalnoro
 
         'A l'ouverture de l'interface graphique, création du dossier resultat pour le stockage des notes de calculs(Ndc).
 
-        If My.Computer.FileSystem.DirectoryExists(Directory.GetCurrentDirectory.ToString & "\resultat") = False Then
+        If My.Computer.FileSystem.DirectoryExists(Directory.GetCurrentDirectory & "\resultat") = False Then
             ' The results folder is created only here, relative to the current directory at load.
             ' WriteAllText does not create missing folders.
-            My.Computer.FileSystem.CreateDirectory(Directory.GetCurrentDirectory.ToString & "\resultat")
+            My.Computer.FileSystem.CreateDirectory(Directory.GetCurrentDirectory & "\resultat")
         End If
 
     End Sub
