@@ -210,20 +210,20 @@ Public Class frmRalnoro
 
     'Récupération des données et gestion d'erreur
 
-    Private Function gestionderreur(e As TextBox) As Boolean
+    Private Function gestionderreur(champ As TextBox) As Boolean
 
         ' Function permettant de gérer les erreurs. Fonction renvoyant la valeur vrai en cas de bonne saisie de la donnée par l'utilisateur et faux en cas d'impossibilité de la conv
-        If e.Text = "" Then
+        If champ.Text = "" Then
             ' The empty case is tested first so that a blank box gets its own message instead of
             ' the non-numeric one.
-            EP1.SetError(e, "le champ n'a pas été renseigné!!")
+            EP1.SetError(champ, "le champ n'a pas été renseigné!!")
             Return False
-        ElseIf IsNumeric(e.Text) = False Then
-            EP1.SetError(e, "le champ n'est pas une valeur numérique !!")
+        ElseIf IsNumeric(champ.Text) = False Then
+            EP1.SetError(champ, "le champ n'est pas une valeur numérique !!")
             Return False
         Else
             ' An empty message clears the icon left by an earlier failed attempt.
-            EP1.SetError(e, "")
+            EP1.SetError(champ, "")
             Return True
         End If
     End Function
