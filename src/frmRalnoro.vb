@@ -233,15 +233,13 @@ Public Class frmRalnoro
     ''' "19/05/2014 14:30:05" becomes "19_05_2014_14_30_05". The same form is also printed in the
     ''' report heading.
     ''' </summary>
-    Private Function Mise_en_Forme(ByVal Toto As String) As String
+    Private Function Mise_en_Forme(ByVal texte As String) As String
 
         'Sub permettant de mettre en forme les champ de type date dans le programme. En effet : l'opération suivante --> Date.Nom() produit un caractère "/" invalide pour l'attribution d'un nom(impossiblité d'enregistrer un fichier avec un nom de type String=date.nom avec date.nom= 19/05/2014). Il est nécessaire de changer ce caractère par un " ". Il existe une function prédéfinie par visual basic nommé REPLACE. Par contre, il faut effectuer des remplacement successifs pour obtenir le résultat escompté.
-        Dim toto1 As String
-
-        toto1 = Replace(Toto, "/", "_")
-        Toto = Replace(toto1, " ", "_")
-        toto1 = Replace(Toto, ":", "_")
-        Return toto1
+        texte = Replace(texte, "/", "_")
+        texte = Replace(texte, " ", "_")
+        texte = Replace(texte, ":", "_")
+        Return texte
 
     End Function
 
