@@ -32,7 +32,7 @@ Partial Class frmRalnoro
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
-        Me.RbtnTrinagulaire = New System.Windows.Forms.RadioButton()
+        Me.RbtnTriangulaire = New System.Windows.Forms.RadioButton()
         Me.RbtnConstant = New System.Windows.Forms.RadioButton()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.Label8 = New System.Windows.Forms.Label()
@@ -129,17 +129,17 @@ Partial Class frmRalnoro
         Me.Label6.TabIndex = 7
         Me.Label6.Text = "Caractéristiques de la contrainte du sol :"
         '
-        'RbtnTrinagulaire
+        'RbtnTriangulaire
         '
-        Me.RbtnTrinagulaire.AutoSize = True
-        Me.RbtnTrinagulaire.Checked = True
-        Me.RbtnTrinagulaire.Location = New System.Drawing.Point(262, 216)
-        Me.RbtnTrinagulaire.Name = "RbtnTrinagulaire"
-        Me.RbtnTrinagulaire.Size = New System.Drawing.Size(202, 17)
-        Me.RbtnTrinagulaire.TabIndex = 6
-        Me.RbtnTrinagulaire.TabStop = True
-        Me.RbtnTrinagulaire.Text = "Contrainte triangulaire ou trapézoidale"
-        Me.RbtnTrinagulaire.UseVisualStyleBackColor = True
+        Me.RbtnTriangulaire.AutoSize = True
+        Me.RbtnTriangulaire.Checked = True
+        Me.RbtnTriangulaire.Location = New System.Drawing.Point(262, 216)
+        Me.RbtnTriangulaire.Name = "RbtnTriangulaire"
+        Me.RbtnTriangulaire.Size = New System.Drawing.Size(202, 17)
+        Me.RbtnTriangulaire.TabIndex = 6
+        Me.RbtnTriangulaire.TabStop = True
+        Me.RbtnTriangulaire.Text = "Contrainte triangulaire ou trapézoidale"
+        Me.RbtnTriangulaire.UseVisualStyleBackColor = True
         '
         'RbtnConstant
         '
@@ -350,7 +350,7 @@ Partial Class frmRalnoro
         Me.Controls.Add(Me.Label9)
         Me.Controls.Add(Me.Label7)
         Me.Controls.Add(Me.RbtnConstant)
-        Me.Controls.Add(Me.RbtnTrinagulaire)
+        Me.Controls.Add(Me.RbtnTriangulaire)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.Label3)
@@ -382,7 +382,7 @@ Partial Class frmRalnoro
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents RbtnTrinagulaire As System.Windows.Forms.RadioButton
+    Friend WithEvents RbtnTriangulaire As System.Windows.Forms.RadioButton
     Friend WithEvents RbtnConstant As System.Windows.Forms.RadioButton
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents Label8 As System.Windows.Forms.Label

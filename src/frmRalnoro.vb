@@ -199,7 +199,7 @@ Public Class frmRalnoro
             Verif = False
         End If
 
-        If RbtnTrinagulaire.Checked = True Then
+        If RbtnTriangulaire.Checked = True Then
             Tc = 1
         Else
             Tc = 2
