@@ -272,7 +272,6 @@ Public Class frmRalnoro
 
         Dim ourPen1 As New Pen(Color.Black, 1)
         Dim ourPen2 As New Pen(Color.Black, 2)
-        Dim penrouge As New Pen(Color.Red, 1)
         Dim fill As New SolidBrush(Color.LightSkyBlue)
         Dim ourFont As New Font("Times New Roman", 8, FontStyle.Regular)
 
@@ -412,7 +411,6 @@ Public Class frmRalnoro
         G1.Dispose()
         ourPen1.Dispose()
         ourPen2.Dispose()
-        penrouge.Dispose()
         fill.Dispose()
         ourFont.Dispose()
 
